@@ -1,10 +1,15 @@
 Imports System.IO
 Imports DravaVan.SendMail
 
+Namespace Backup_Logging
 Public Class Logging
     Public Shared Logfile As String = ""
     Private WebServ_SendMail As SendMailSoapClient
     Public Shared mMail As String = ""
+    Public Sub New(tmailadress As String)
+        WebServ_SendMail = New SendMailSoapClient
+        SET_MAIL(tmailadress)
+    End Sub
     ''' <summary>
     ''' The file line has the timestamp directly in front of the text with no separator, while the
     ''' console gets the text alone. Logfile must be set before the first call.
@@ -39,7 +44,7 @@ Public Class Logging
     Public Sub LogProgrammStep(Message As String)
         Logline(vbCrLf & Message & vbCrLf)
     End Sub
-    Private Sub SendLogMail(tText As String)
+    Friend Sub SendLogMail(tText As String)
         Dim tEmpfaenger As String = ""
         If mMail = String.Empty Then
             tEmpfaenger = "Backup@company.example"
@@ -64,3 +69,4 @@ Public Class Logging
         End If
     End Sub
 End Class
+End Namespace

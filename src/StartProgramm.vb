@@ -6,7 +6,7 @@ Module StartProgramm
     <STAThread>
     Sub Main()
         Dim pr As New DravaVan.mMain
-        pr.Main_Routine()
+        pr.StartBackup()
     End Sub
 
 End Module
