@@ -9,7 +9,7 @@ Namespace Backup_Reporting
         ''' Each list is cut to its maximum, with a line telling how many more there are. With
         ''' OnlyOnErrors nothing is sent unless file or common errors were recorded.
         ''' </summary>
-        Public Function SendBackupOverview(SourcePath As String, DestPath As String, DataLength As Long, FileCount As Integer, Stats As Statistics.BackupStatistic, Logging As Backup_Logging.Logging, MaxFileErrors As Integer, MaxCommonErrors As Integer, MaxInformation As Integer, SendMail As Boolean, OnlyOnErrors As Boolean, LogOverview As Boolean) As String
+        Public Sub SendBackupOverview(SourcePath As String, DestPath As String, DataLength As Long, FileCount As Integer, Stats As Statistics.BackupStatistic, Logging As Backup_Logging.Logging, MaxFileErrors As Integer, MaxCommonErrors As Integer, MaxInformation As Integer, SendMail As Boolean, OnlyOnErrors As Boolean, LogOverview As Boolean)
             Dim sb As New StringBuilder
             sb.AppendLine("Job: " & Stats.JobName)
             sb.AppendLine("Kunde: " & Stats.CustomerName)
@@ -32,8 +32,7 @@ Namespace Backup_Reporting
             If SendMail AndAlso (Not OnlyOnErrors OrElse Stats.FileErrors.Count > 0 OrElse Stats.CommonErrors.Count > 0) Then
                 Logging.SendLogMail(Overview)
             End If
-            Return Overview
-        End Function
+        End Sub
 
         Private Sub AppendList(sb As StringBuilder, Title As String, Lines As List(Of String), Max As Integer)
             sb.AppendLine()

@@ -57,4 +57,26 @@ Public Class ProgramTests
         Assert.Equal(warnings + 1, mMain.Stats.CommonErrors.Count)
         Assert.Equal("kunde@example.org", Backup_Logging.Logging.mMail)
     End Sub
+
+    <Fact>
+    Sub OverviewCutsListsAndMailsOnlyOnErrors()
+        Backup_Logging.Logging.Logfile = Path.GetTempFileName()
+        Dim log As New Backup_Logging.Logging("")
+        Dim stats As New Statistics.BackupStatistic With {.JobName = "DravaVan", .SameVersionFileCount = 4}
+        ' Without errors and with OnlyOnErrors no mail goes out, so no mail service is needed.
+        Backup_Reporting.ReportFunctions.SendBackupOverview("/quelle;", "Ziel", 1234, 5, stats, log, 2, 10, 3, True, True, True)
+        Dim overview = mMain.Stats.Information.Last.Split({Environment.NewLine}, StringSplitOptions.None)
+        Assert.Contains("Dateien: 5", overview)
+        Assert.Contains("Unveränderte Dateien: 4", overview)
+        Assert.Contains("Bytes: 1234", overview)
+
+        For i = 1 To 3
+            stats.FileErrors.Add("/quelle/" & i, New IOException("gesperrt"))
+        Next
+        Backup_Reporting.ReportFunctions.SendBackupOverview("/quelle;", "Ziel", 1234, 5, stats, log, 2, 10, 3, False, True, True)
+        overview = mMain.Stats.Information.Last.Split({Environment.NewLine}, StringSplitOptions.None)
+        Assert.Contains("/quelle/2: gesperrt", overview)
+        Assert.DoesNotContain("/quelle/3: gesperrt", overview)
+        Assert.Contains("... und 1 weitere", overview)
+    End Sub
 End Class
