@@ -32,8 +32,8 @@ Public Class BackupService
     Implements BackupSoap
 
     Private ReadOnly Data As String
-    ''' <summary>File date recorded by FindravaVan, by customer and local file name.</summary>
-    Private ReadOnly FileDates As New Dictionary(Of String, String)
+    ''' <summary>What FindravaVan recorded (filedate, filesize), by customer and local file name.</summary>
+    Private ReadOnly Recorded As New Dictionary(Of String, FindravaVanRequestBody)
 
     Public Sub New(DataFolder As String)
         Data = DataFolder
@@ -67,13 +67,13 @@ Public Class BackupService
     End Function
 
     Public Function FindravaVan(request As FindravaVanRequest) As FindravaVanResponse Implements BackupSoap.FindravaVan
-        FileDates(request.Body.CustomerName & "|" & request.Body.Local_FileName) = request.Body.filedate & "|" & request.Body.filesize
+        Recorded(request.Body.CustomerName & "|" & request.Body.Local_FileName) = request.Body
         Return New FindravaVanResponse With {.Body = New FindravaVanResponseBody}
     End Function
 
     Public Function CheckServerFileVersion(request As CheckServerFileVersionRequest) As CheckServerFileVersionResponse Implements BackupSoap.CheckServerFileVersion
-        Dim recorded As String = Nothing
-        Dim same = FileDates.TryGetValue(request.Body.CustomerName & "|" & request.Body.Local_FileName, recorded) AndAlso recorded.Split("|"c)(0) = request.Body.LocalFileDate
+        Dim recordedFile As FindravaVanRequestBody = Nothing
+        Dim same = Recorded.TryGetValue(request.Body.CustomerName & "|" & request.Body.Local_FileName, recordedFile) AndAlso recordedFile.filedate = request.Body.LocalFileDate
         Return New CheckServerFileVersionResponse With {.Body = New CheckServerFileVersionResponseBody With {.CheckServerFileVersionResult = same}}
     End Function
 
