@@ -329,11 +329,15 @@ Public Class mMain
                         If File.Exists(DecKeyFile) Then
                             ' Trim keeps a trailing newline or spaces out of the key derivation.
                             CryptoKeyCustomer = File.ReadAllText(DecKeyFile).Trim
+                            ' The plain key is removed again as soon as it is read.
+                            File.Delete(DecKeyFile)
 
                             CryptoKey = ISH_Crypto.CreateKey(CryptoKeyCustomer)
                             CryptoIV = ISH_Crypto.CreateIV(CryptoKeyCustomer)
                         End If
                     End If
+                    ' Without the customer key the file fails here, before anything is uploaded unencrypted.
+                    If CryptoKey Is Nothing Then Throw New FileNotFoundException("Kein Kundenschlüssel gefunden", EncKeyFile)
                 End If
 
                 Dim finf As New FileInfo(TargetFile)

@@ -91,10 +91,13 @@ Public Class JobTests
     Sub EncryptedRunStoresAesBlocks()
         Dim crypto As New ISH_Backup_Crypto.ISH_Backup_Crypto
         Dim publicKey = CStr(GetType(mMain).GetField("PublicCryptoKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(New mMain))
+        RunProgram("-cust:OhneSchluessel", "-crypto:yes", Source)
+        Assert.False(Directory.Exists(Stored("OhneSchluessel", "")))
         Dim keyFolder = Directory.CreateDirectory(Path.Combine(ProgramFolder, "Crypto")).FullName
         Try
             File.WriteAllBytes(Path.Combine(keyFolder, "KEY.txt.ishcrypto"), crypto.EncryptBytes(Text.Encoding.UTF8.GetBytes("Kundenschlüssel" & vbLf), crypto.CreateKey(publicKey), crypto.CreateIV(publicKey), ISH_Backup_Crypto.ISH_Backup_Crypto.EnOrDeCrypt.Encrypt))
             RunProgram("-crypto:yes", Source)
+            Assert.False(File.Exists(Path.Combine(keyFolder, "KEY.txt")))
         Finally
             Directory.Delete(keyFolder, True)
         End Try
