@@ -355,9 +355,9 @@ Public Class mMain
                     Dim bufferSize As Integer = 4096
                     Dim ReadBytes As Integer = 0
 
-                    ' This FileStream constructor requests read/write access, so read-only or
-                    ' locked files throw and are logged as failed.
-                    Using myfs As FileStream = New FileStream(TargetFile, FileMode.Open)
+                    ' Read access only, and sharing with other programs that have the file open, so
+                    ' read-only and open files are backed up too.
+                    Using myfs As FileStream = New FileStream(TargetFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                         ' finf.Length is taken once; bytes appended later are not sent. A
                         ' 10,000-byte file goes as 4096, 4096 and 1808 bytes; an empty file sends
                         ' no chunk and only calls FindravaVan.

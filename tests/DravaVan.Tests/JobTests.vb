@@ -61,7 +61,14 @@ Public Class JobTests
 
     <Fact>
     Sub BackupRunStoresFilesAndReports()
-        RunProgram("-cust:Kunde", "-ex:" & Source & "\/skip", "-mail:kunde@example.org", Source)
+        ' Immutable, so that even root may only read it.
+        Dim readOnlyFile = Path.Combine(Source, "small.txt")
+        Process.Start("chattr", "+i " & readOnlyFile).WaitForExit()
+        Try
+            RunProgram("-cust:Kunde", "-ex:" & Source & "\/skip", "-mail:kunde@example.org", Source)
+        Finally
+            Process.Start("chattr", "-i " & readOnlyFile).WaitForExit()
+        End Try
 
         Assert.Equal(Big, File.ReadAllBytes(Stored("Kunde", "big.bin")))
         Assert.Equal("klein", File.ReadAllText(Stored("Kunde", "small.txt")))
