@@ -351,7 +351,7 @@ Public Class mMain
                     result = "OK"
                     Dim ServerFilename As String = WebBackupResult(1)
 
-                    Dim totalSize As Integer = 0
+                    Dim totalSize As Long = 0
                     Dim bufferSize As Integer = 4096
                     Dim ReadBytes As Integer = 0
 
