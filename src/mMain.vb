@@ -375,7 +375,7 @@ Public Class mMain
                             Buffer = ISH_Crypto.EncryptBytes(Buffer, CryptoKey, CryptoIV, ISH_Backup_Crypto.ISH_Backup_Crypto.EnOrDeCrypt.Encrypt)
 
                             ' Each chunk goes through EncryptBytes on its own before upload.
-                            WebBack.UploadData(WebBackupResult(1), Buffer)
+                            WebBack.UploadData(ServerFilename, Buffer)
 
                             totalSize += ReadBytes
                         End While
@@ -383,7 +383,7 @@ Public Class mMain
 
                     ' Reports the local, unencrypted length and the write time read before the
                     ' upload.
-                    WebBack.FindravaVan(WebBackupResult(1), Customername, TargetFile, StartPath, True, LastWriteTime, finf.Length)
+                    WebBack.FindravaVan(ServerFilename, Customername, TargetFile, StartPath, True, LastWriteTime, finf.Length)
 
                     Return True
                 Else
