@@ -282,8 +282,7 @@ Public Class mMain
     ''' </summary>
     Function createEmptyFile(ServerFilePath As String) As String
         Using fs As FileStream = New FileStream(ServerFilePath, FileMode.CreateNew)
-            Dim startinfo(0) As Byte
-            fs.WriteByte(startinfo(0))
+            fs.WriteByte(0)
         End Using
         Return "OK"
 
@@ -295,7 +294,6 @@ Public Class mMain
     ''' finds the same version online; False when the service refuses or an exception is caught.
     ''' </summary>
     Private Function BackupFile(TargetFile As String, StartPath As String, Stats As Statistics.BackupStatistic, Optional Differential As Boolean = False, Optional Crypto As Boolean = False) As Boolean
-        Dim result As String = ""
         ' Read before the Try, so an exception here reaches DoBackupFolder. The same
         ' second-precision string goes to CheckServerFileVersion and FindravaVan.
         Dim LastWriteTime As String = System.IO.File.GetLastWriteTime(TargetFile).ToString("yyyyMMddHHmmss")
@@ -348,7 +346,6 @@ Public Class mMain
                 ' Any status other than OK (any case) returns False before the file is opened, so
                 ' nothing is uploaded or counted.
                 If WebBackupResult(0).ToUpper = "OK" Then
-                    result = "OK"
                     Dim ServerFilename As String = WebBackupResult(1)
 
                     Dim totalSize As Long = 0
@@ -369,7 +366,7 @@ Public Class mMain
                             End If
 
                             Dim Buffer(ReadBytes - 1) As Byte
-                            Dim numRead As Integer = myfs.Read(Buffer, 0, ReadBytes)
+                            myfs.Read(Buffer, 0, ReadBytes)
 
                             'Encrypt Buffer
                             Buffer = ISH_Crypto.EncryptBytes(Buffer, CryptoKey, CryptoIV, ISH_Backup_Crypto.ISH_Backup_Crypto.EnOrDeCrypt.Encrypt)
