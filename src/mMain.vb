@@ -241,8 +241,8 @@ Public Class mMain
                 ' BackupFile also returns True for files skipped as already stored, so FileCount
                 ' and DataLength include them; DataLength is the local, unencrypted size.
                 If success Then
-                    Dim strInfo As New System.IO.FileInfo(filePath)
-                    Stats.DataLength += strInfo.Length
+                    Dim finf As New System.IO.FileInfo(filePath)
+                    Stats.DataLength += finf.Length
                     Stats.FileCount += 1
                 End If
             Next
