@@ -3,11 +3,6 @@ Imports DravaVan.BackupStatisticsReportWebService
 Imports DravaVan.SendMail
 Imports DravaVan.WebBackup
 
-Imports ISH_Backup_Crypto.ISH_Backup_Crypto
-Imports Backup_Logging.Logging
-Imports Backup_Reporting.ReportFunctions
-Imports Statistics.BackupStatistic
-
 ''' <summary>
 ''' Command-line backup driver: reads arguments, walks each source folder recursively, uploads its
 ''' files through the backup service, then reports totals to the statistics service and by mail.
